@@ -1,0 +1,59 @@
+Public Class Model
+    Private Amodel() As String
+    Private Am() As String
+
+    Private Sub Model_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+        Dim amText As String = Get_File("http://garrorio.github.io/FirmTool/FirmTool/Am.html")
+        ' Split on line feed only, so a carriage return before it stays at the end of each entry.
+        Me.Am = amText.Split(Chr(10))
+        Dim Model As String = Get_File("http://garrorio.github.io/FirmTool/FirmTool/Amodel.html")
+        Me.Amodel = Model.Split(Chr(10))
+        For i As Integer = 0 To Me.Am.Count - 1
+            ListBox1.Items.Add(Me.Am(i))
+        Next
+    End Sub
+
+    Private Sub Model_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        Form1.Show()
+        Me.Hide()
+    End Sub
+
+    Private Sub ListBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ListBox1.SelectedIndexChanged
+        ' These header strings must match the category lines in Am exactly, or a header is handled
+        ' as a model.
+        If ListBox1.SelectedItem = "----- iPod -----" Or ListBox1.SelectedItem = "----- iPhone -----" Or ListBox1.SelectedItem = "---- iPad Pro ----" Or ListBox1.SelectedItem = "------ iPad ------" Or ListBox1.SelectedItem = "---- iPad Mini ----" Then
+            'Do niet doorgaan als je op een categorie klikt
+
+        Else
+            Return_Identifiant(ListBox1.SelectedItem)
+        End If
+    End Sub
+
+    Sub Return_Identifiant(ByVal Model As String)
+        Dim ItemName As String = ListBox1.SelectedItem
+        Dim Identifiant As String
+        For Each Information In Amodel
+            ' Any line containing the selected text matches; removing "name=" leaves the
+            ' identifier, so "A=B" gives "B".
+            If Information.Contains(ItemName) Then
+                Identifiant = Replace(Information.ToString, ListBox1.SelectedItem + "=", "")
+                MsgBox(Identifiant)
+                Form1.ComboBox1.SelectedItem = Identifiant
+                Me.Close()
+            End If
+        Next
+
+    End Sub
+
+    Function Get_File(ByVal url As String)
+        Dim Down As New System.Net.WebClient()
+        Dim Start = Down.DownloadString(New Uri(url))
+
+        ' Paragraph tags are stripped so each line holds plain text.
+        Dim ca = Replace(Start, "<p>", "")
+        ca = Replace(ca, "</p>", "")
+        Return ca
+    End Function
+
+
+End Class
