@@ -6,7 +6,7 @@ Module Fonctions
     Private WithEvents Api_Down As WebClient
 
     Public Function IsConnectionAvailable() As Boolean
-        Dim uriSite As New Uri("http://www.google.fr")
+        Dim uriSite As New Uri(My.Settings.Check_Url)
         Dim reqFC As WebRequest = WebRequest.Create(uriSite)
         Dim repFC As WebResponse
         ' Any failure, such as DNS, a timeout or an HTTP error, yields False.
@@ -67,7 +67,7 @@ Module Fonctions
     End Function
 
     Function Get_Internet_Size(ByVal _Model As String, ByVal _Version_Build As String)
-        Dim _url_Size = "https://api.ipsw.me/v2.1/" + _Model + "/" + _Version_Build + "/filesize"
+        Dim _url_Size = My.Settings.Api_Url + _Model + "/" + _Version_Build + "/filesize"
         Dim File_Size As String
         File_Size = Get_Internet_String(_url_Size)
         Return (File_Size)
@@ -75,7 +75,7 @@ Module Fonctions
 
     Public Function Get_Internet_Signed(ByVal _Model As String, ByVal _Version_Build As String)
         Dim Check_Signed As Boolean
-        Dim url = "https://api.ipsw.me/v2.1/" + _Model + "/" + _Version_Build + "/info.json"
+        Dim url = My.Settings.Api_Url + _Model + "/" + _Version_Build + "/info.json"
         Dim odp = Get_Internet_String(url)
         ' This matches the exact text "signed": true, including the spacing and trailing comma; if
         ' neither form is found, the result stays False.
@@ -100,7 +100,7 @@ Module Fonctions
         ' Assigning a new client to the WithEvents field detaches the handlers from any previous
         ' one.
         Api_Down = New WebClient
-        Api_Down.DownloadFileAsync(New Uri("https://api.ipsw.me/v2.1/" & _model_ & "/" & _ios_ & "/url/dl"), FileDirectory)
+        Api_Down.DownloadFileAsync(New Uri(My.Settings.Api_Url & _model_ & "/" & _ios_ & "/url/dl"), FileDirectory)
         Form1.T_Time.Start()
         Form1.Timer2.Start()
     End Sub

@@ -23,7 +23,7 @@ Public Class Form1
         Dim responseString() As String
         ' Each line of the reply becomes one item. A trailing line feed leaves an empty item,
         ' which the selection handlers ignore.
-        responseString = Split(Get_Internet_String("http://downloads.example/FirmTool/FirmTool/model.html"), vbLf)
+        responseString = Split(Get_Internet_String(My.Settings.Models_Url & "model.html"), vbLf)
         Dim I As Integer
         For I = 0 To responseString.Count - 1
             ComboBox1.Items.Add(responseString(I))
@@ -43,7 +43,7 @@ Public Class Form1
         ' Removes every comma from the model before building the page name, so "X1,2" requests
         ' "X12.html".
         Dim Device As String = Replace(ComboBox1.SelectedItem, ",", "", 1)
-        Dim response As String = "http://downloads.example/FirmTool/FirmTool/Device/" & Device & ".html"
+        Dim response As String = My.Settings.Models_Url & "Device/" & Device & ".html"
         Dim responseString() As String
         responseString = Split(Get_Internet_String(response), vbLf)
         Dim I As Integer
@@ -76,7 +76,7 @@ Public Class Form1
     End Sub
     Private Sub Button_Download_Click(sender As Object, e As EventArgs) Handles Button_Download.Click
         Active_Control(False)
-        Dim ipswFileName As String = Get_Internet_String("http://api.ipsw.me/v2.1/" & Variables.Type & "/" & iOS & "/filename")
+        Dim ipswFileName As String = Get_Internet_String(My.Settings.Api_Url & Variables.Type & "/" & iOS & "/filename")
         ' An empty reply means no firmware file was found. The button is re-enabled so the user
         ' can try again.
         If ipswFileName <> "" AndAlso IsPlainFileName(ipswFileName) Then 'if ipsw founded

@@ -8,7 +8,7 @@ Module Update
     Dim dls As Integer = 0
 
     Sub Check_Update()
-        Internet_Version = Get_Internet_String("http://garrorio.github.io/FirmTool/FirmTool/Update/version.html")
+        Internet_Version = Get_Internet_String(My.Settings.Help_Url & "Update/version.html")
         ' This is a plain string compare, so any difference counts as an update, even an older
         ' version online.
         If Local_Version <> Internet_Version Then

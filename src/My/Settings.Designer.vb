@@ -39,6 +39,42 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://www.google.fr")> _
+        Public ReadOnly Property Check_Url() As String
+            Get
+                Return CType(Me("Check_Url"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("https://api.ipsw.me/v2.1/")> _
+        Public ReadOnly Property Api_Url() As String
+            Get
+                Return CType(Me("Api_Url"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://downloads.example/FirmTool/FirmTool/")> _
+        Public ReadOnly Property Models_Url() As String
+            Get
+                Return CType(Me("Models_Url"), String)
+            End Get
+        End Property
+
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(), _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(), _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://garrorio.github.io/FirmTool/FirmTool/")> _
+        Public ReadOnly Property Help_Url() As String
+            Get
+                Return CType(Me("Help_Url"), String)
+            End Get
+        End Property
     End Class
 End Namespace
 
