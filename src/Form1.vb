@@ -66,7 +66,7 @@ Public Class Form1
             Dim iOS As String = ComboBox2.SelectedItem
             Variables.iOS = iOS
         End If
-        Signed = Get_Internet_Signed(ComboBox1.SelectedItem, ComboBox2.SelectedItem)
+        Signed = Get_Internet_Signed(ComboBox1.SelectedItem, iOS)
         Label_Signed.Text = "Signed : " & Signed.ToString
         ' 1048576 is 1024 × 1024, so bytes become Mo. For example, 3221225472 bytes gives 3072 Mo.
         ' CInt rounds to the nearest whole number.
