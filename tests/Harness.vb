@@ -85,8 +85,8 @@ Public Module Harness
     End Function
 
     ''' <summary>
-    ''' Answers the next message box that this thread shows with the given result, from a timer that the
-    ''' box's own modal loop runs.
+    ''' Answers the next message box that this thread shows with the given result, from a timer
+    ''' that the box's own modal loop runs.
     ''' </summary>
     Function Answer(given As DialogResult) As Reply
         Dim reply As New Reply()
