@@ -41,11 +41,12 @@ Public Module StandIn
     Private Sub Answer(context As HttpListenerContext, root As String)
         Dim response = context.Response
         Dim asked = Uri.UnescapeDataString(context.Request.Url.AbsolutePath).TrimStart("/"c)
+        Dim page = Path.Combine(root, asked)
         Try
             If asked = "" Then
                 response.StatusCode = 200
-            ElseIf File.Exists(Path.Combine(root, asked)) Then
-                Send(response, File.ReadAllBytes(Path.Combine(root, asked)))
+            ElseIf File.Exists(page) Then
+                Send(response, File.ReadAllBytes(page))
             Else
                 Answer_Api(response, asked.Split(New Char() {"/"c}, 3))
             End If
