@@ -38,8 +38,10 @@ Module Fonctions
 
      Public Function Get_Internet_String(ByVal url As String)
         Enable_Tls12()
-        Dim wbc As WebClient = New WebClient()
-        Dim S = wbc.DownloadString(New Uri(url))
+        Dim S As String
+        Using wbc As WebClient = New WebClient()
+            S = wbc.DownloadString(New Uri(url))
+        End Using
         Dim result = Replace(S, "<p>", "")
         result = Replace(result, "</p>", "")
         Return result
@@ -118,9 +120,23 @@ Module Fonctions
                 Form1.T_Time.Stop()
                 Taille_Actuelle = 0
                 Temp_Passe = 0
-                Download_engaged = 0
             End If
         Else
+        End If
+    End Sub
+
+    Private Sub Api_Down_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles Api_Down.DownloadFileCompleted
+        ' Progress may report 100 % more than once; the counter stays up until the download ends.
+        Download_engaged = 0
+        If e.Error IsNot Nothing Then
+            ' The timers stop before the message, as a tick on a file that was never made would throw.
+            Active_Control(True)
+            Form1.Timer1.Stop()
+            Form1.Timer2.Stop()
+            Form1.T_Time.Stop()
+            Taille_Actuelle = 0
+            Temp_Passe = 0
+            MsgBox("The IPSW could not be downloaded !" & vbNewLine & e.Error.Message, MsgBoxStyle.Critical, "FirmTool")
         End If
     End Sub
 

@@ -33,9 +33,9 @@ Public Class Model
         Dim ItemName As String = ListBox1.SelectedItem
         Dim Identifiant As String
         For Each Information In Amodel
-            ' Any line containing the selected text matches; removing "name=" leaves the
-            ' identifier, so "A=B" gives "B".
-            If Information.Contains(ItemName) Then
+            ' Only the line that starts with the selected name and "=" matches; removing "name="
+            ' leaves the identifier, so "A=B" gives "B".
+            If Information.StartsWith(ItemName & "=") Then
                 Identifiant = Replace(Information.ToString, ListBox1.SelectedItem + "=", "")
                 MsgBox(Identifiant)
                 Form1.ComboBox1.SelectedItem = Identifiant
@@ -46,8 +46,10 @@ Public Class Model
     End Sub
 
     Function Get_File(ByVal url As String)
-        Dim Down As New System.Net.WebClient()
-        Dim Start = Down.DownloadString(New Uri(url))
+        Dim Start As String
+        Using Down As New System.Net.WebClient()
+            Start = Down.DownloadString(New Uri(url))
+        End Using
 
         ' Paragraph tags are stripped so each line holds plain text.
         Dim ca = Replace(Start, "<p>", "")

@@ -32,6 +32,9 @@ Public Module Harness
         File.WriteAllText(Path.Combine(other, "iPhone9,2", "14E304", "filename"), "")
         Directory.CreateDirectory(Path.Combine(other, "iPhone9,2", "14F89"))
         File.WriteAllText(Path.Combine(other, "iPhone9,2", "14F89", "filename"), "../evil.ipsw")
+        ' Under "gone/" the API names a file but has nothing to send: the download gets a 404.
+        Directory.CreateDirectory(Path.Combine(other, "gone", "iPod7,1", "14F89"))
+        File.WriteAllText(Path.Combine(other, "gone", "iPod7,1", "14F89", "filename"), "iPod7,1_10.3.2_14F89_Restore.ipsw")
         StandIn.Serve(8197, other)
         For Each setting In {"Check_Url", "Api_Url", "Models_Url", "Help_Url"}
             App.MySettings.Default(setting) = Site
@@ -85,16 +88,18 @@ Public Module Harness
     End Function
 
     ''' <summary>
-    ''' Answers the next message box that this thread shows with the given result, from a timer
-    ''' that the box's own modal loop runs.
+    ''' Answers the next message box that this thread shows, or the next boxes up to the number
+    ''' given, with the given result, from a timer that the box's own modal loop runs. The reply
+    ''' holds the text of the last box answered.
     ''' </summary>
-    Function Answer(given As DialogResult) As Reply
+    Function Answer(given As DialogResult, Optional boxes As Integer = 1) As Reply
         Dim reply As New Reply()
         Dim watch As New Windows.Forms.Timer With {.Interval = 100}
         AddHandler watch.Tick, Sub()
                                    For Each box As Form In Application.OpenForms
-                                       If box.GetType().Name = "MessageBoxForm" Then
-                                           watch.Stop()
+                                       If box.GetType().Name = "MessageBoxForm" AndAlso box.DialogResult = DialogResult.None Then
+                                           boxes -= 1
+                                           If boxes = 0 Then watch.Stop()
                                            reply.Text = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
                                            box.DialogResult = given
                                            Exit For

@@ -84,6 +84,20 @@ Public Class JobTests
                 Dim saved = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Desktop), "iPod7,1_10.3.2_14F89_Restore.ipsw")
                 Assert.Equal(2097152, New FileInfo(saved).Length)
                 File.Delete(saved)
+                ' A download that fails says so, gives the controls back and stops the timers.
+                main.ComboBox2.SelectedIndex = -1
+                main.ComboBox2.SelectedItem = "10.3.2 (14F89)"
+                Answer(DialogResult.OK)
+                Pointing("Api_Url", OtherSite & "gone/", Sub() main.Button_Download.PerformClick())
+                Dim failed = Answer(DialogResult.OK)
+                waited.Restart()
+                Do While failed.Text Is Nothing AndAlso waited.Elapsed.TotalSeconds < 30
+                    Application.DoEvents()
+                Loop
+                Assert.StartsWith("The IPSW could not be downloaded !" & vbNewLine, failed.Text)
+                Assert.True(main.ComboBox1.Enabled And main.ComboBox2.Enabled And main.Button_Model.Enabled)
+                Assert.False(main.Timer1.Enabled Or main.Timer2.Enabled Or main.T_Time.Enabled)
+                File.Delete(saved)
             End Sub)
     End Sub
 
@@ -102,6 +116,11 @@ Public Class JobTests
                 Assert.Equal("10.3.2 (14F89)", main.ComboBox2.Items(0))
                 Assert.False(help.Visible)
                 Assert.True(main.Visible)
+                ' "iPhone 7" gives its own identifier alone, not also the line of "iPhone 7 Plus".
+                main.Button_Model.PerformClick()
+                Dim shown = Answer(DialogResult.OK, 2)
+                App.MyProject.Forms.Model.ListBox1.SelectedItem = "iPhone 7"
+                Assert.Equal("iPhone9,1", shown.Text)
             End Sub)
     End Sub
 
