@@ -47,22 +47,20 @@ Module Fonctions
         Return result
     End Function
 
-    Public Function RecupererChaine(ByVal _File As String, ByVal Chaine1 As String, ByVal Chaine2 As String) As String
-        Dim fichier As String
-        fichier = _File
+    Public Function RecupererChaine(ByVal Chaine As String, ByVal Chaine1 As String, ByVal Chaine2 As String) As String
         Dim valeur As String
         valeur = String.Empty
         Dim I, dernierIndex As Integer
 
         ' Returns an empty string when either marker is missing. Chaine2 is searched only after
         ' Chaine1, e.g. "a[x]b" with "[" and "]" gives "x".
-        I = fichier.IndexOf(Chaine1, 0)
+        I = Chaine.IndexOf(Chaine1, 0)
         If I <> -1 Then
             I = I + Chaine1.Length
-            dernierIndex = fichier.IndexOf(Chaine2, I)
+            dernierIndex = Chaine.IndexOf(Chaine2, I)
 
             If dernierIndex <> -1 Then
-                valeur = fichier.Substring(I, dernierIndex - I)
+                valeur = Chaine.Substring(I, dernierIndex - I)
             End If
         End If
         Return valeur
@@ -70,9 +68,7 @@ Module Fonctions
 
     Function Get_Internet_Size(ByVal _Model As String, ByVal _Version_Build As String)
         Dim _url_Size = My.Settings.Api_Url + _Model + "/" + _Version_Build + "/filesize"
-        Dim File_Size As String
-        File_Size = Get_Internet_String(_url_Size)
-        Return (File_Size)
+        Return Get_Internet_String(_url_Size)
     End Function
 
     Public Function Get_Internet_Signed(ByVal _Model As String, ByVal _Version_Build As String)

@@ -60,14 +60,12 @@ Public Class Form1
         Label_Signed.Text = "Signed : N/A"
         Label_Size.Text = "Filesize : N/A"
         If iOS_Version.Contains("(") = True Then
-            Dim iOS As String = RecupererChaine(ComboBox2.SelectedItem, "(", ")")
-            Variables.iOS = iOS
+            Variables.iOS = RecupererChaine(ComboBox2.SelectedItem, "(", ")")
         Else
-            Dim iOS As String = ComboBox2.SelectedItem
-            Variables.iOS = iOS
+            Variables.iOS = ComboBox2.SelectedItem
         End If
         Signed = Get_Internet_Signed(ComboBox1.SelectedItem, iOS)
-        Label_Signed.Text = "Signed : " & Signed.ToString
+        Label_Signed.Text = "Signed : " & Signed
         ' 1048576 is 1024 × 1024, so bytes become Mo. For example, 3221225472 bytes gives 3072 Mo.
         ' CInt rounds to the nearest whole number.
         Filesize = CInt(Get_Internet_Size(ComboBox1.SelectedItem, iOS) / 1048576)

@@ -36,7 +36,7 @@ Public Class Model
             ' Only the line that starts with the selected name and "=" matches; removing "name="
             ' leaves the identifier, so "A=B" gives "B".
             If Information.StartsWith(ItemName & "=") Then
-                Identifiant = Replace(Information.ToString, ListBox1.SelectedItem + "=", "")
+                Identifiant = Replace(Information, ListBox1.SelectedItem + "=", "")
                 MsgBox(Identifiant)
                 Form1.ComboBox1.SelectedItem = Identifiant
                 Me.Close()
