@@ -77,9 +77,9 @@ Module Fonctions
         Dim odp = Get_Internet_String(url)
         ' This matches the exact text "signed": true, including the spacing and trailing comma; if
         ' neither form is found, the result stays False.
-        If odp.Contains(Chr(34) & "signed" & Chr(34) & ": true,") Then
+        If odp.Contains(ControlChars.Quote & "signed" & ControlChars.Quote & ": true,") Then
             Check_Signed = True
-        ElseIf odp.Contains(Chr(34) & "signed" & Chr(34) & ": false,") Then
+        ElseIf odp.Contains(ControlChars.Quote & "signed" & ControlChars.Quote & ": false,") Then
             Check_Signed = False
         End If
         Return (Check_Signed)

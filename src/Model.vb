@@ -5,9 +5,9 @@ Public Class Model
     Private Sub Model_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim amText As String = Get_File(My.Settings.Help_Url & "Am.html")
         ' Split on line feed only, so a carriage return before it stays at the end of each entry.
-        Me.Am = amText.Split(Chr(10))
+        Me.Am = amText.Split(ControlChars.Lf)
         Dim Model As String = Get_File(My.Settings.Help_Url & "Amodel.html")
-        Me.Amodel = Model.Split(Chr(10))
+        Me.Amodel = Model.Split(ControlChars.Lf)
         For i As Integer = 0 To Me.Am.Count - 1
             ListBox1.Items.Add(Me.Am(i))
         Next
