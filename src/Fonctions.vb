@@ -74,22 +74,22 @@ Module Fonctions
     Public Function Get_Internet_Signed(ByVal _Model As String, ByVal _Version_Build As String)
         Dim Check_Signed As Boolean
         Dim url = My.Settings.Api_Url + _Model + "/" + _Version_Build + "/info.json"
-        Dim odp = Get_Internet_String(url)
+        Dim info = Get_Internet_String(url)
         ' This matches the exact text "signed": true, including the spacing and trailing comma; if
         ' neither form is found, the result stays False.
-        If odp.Contains(ControlChars.Quote & "signed" & ControlChars.Quote & ": true,") Then
+        If info.Contains(ControlChars.Quote & "signed" & ControlChars.Quote & ": true,") Then
             Check_Signed = True
-        ElseIf odp.Contains(ControlChars.Quote & "signed" & ControlChars.Quote & ": false,") Then
+        ElseIf info.Contains(ControlChars.Quote & "signed" & ControlChars.Quote & ": false,") Then
             Check_Signed = False
         End If
         Return (Check_Signed)
     End Function
 
     Function Get_Local_Size(ByVal _File As String)
-        Dim _Combined = My.Computer.FileSystem.GetFileInfo(_File)
+        Dim _Info = My.Computer.FileSystem.GetFileInfo(_File)
         Dim SIZE_Local As String
         ' Converts bytes to MiB, e.g. 3145728 bytes gives "3" and 1572864 gives "1.5".
-        SIZE_Local = _Combined.Length / 1048576
+        SIZE_Local = _Info.Length / 1048576
         Return (SIZE_Local)
     End Function
 

@@ -43,9 +43,9 @@ Public Class Form1
         ' Removes every comma from the model before building the page name, so "X1,2" requests
         ' "X12.html".
         Dim Device As String = Replace(ComboBox1.SelectedItem, ",", "", 1)
-        Dim response As String = My.Settings.Models_Url & "Device/" & Device & ".html"
+        Dim url As String = My.Settings.Models_Url & "Device/" & Device & ".html"
         Dim responseString() As String
-        responseString = Split(Get_Internet_String(response), vbLf)
+        responseString = Split(Get_Internet_String(url), vbLf)
         Dim I As Integer
         For I = 0 To responseString.Count - 1
             ComboBox2.Items.Add(responseString(I))

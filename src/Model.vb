@@ -6,8 +6,8 @@ Public Class Model
         Dim amText As String = Get_File(My.Settings.Help_Url & "Am.html")
         ' Split on line feed only, so a carriage return before it stays at the end of each entry.
         Me.Am = amText.Split(ControlChars.Lf)
-        Dim Model As String = Get_File(My.Settings.Help_Url & "Amodel.html")
-        Me.Amodel = Model.Split(ControlChars.Lf)
+        Dim amodelText As String = Get_File(My.Settings.Help_Url & "Amodel.html")
+        Me.Amodel = amodelText.Split(ControlChars.Lf)
         For i As Integer = 0 To Me.Am.Count - 1
             ListBox1.Items.Add(Me.Am(i))
         Next
@@ -46,15 +46,15 @@ Public Class Model
     End Sub
 
     Function Get_File(ByVal url As String)
-        Dim Start As String
+        Dim page As String
         Using Down As New System.Net.WebClient()
-            Start = Down.DownloadString(New Uri(url))
+            page = Down.DownloadString(New Uri(url))
         End Using
 
         ' Paragraph tags are stripped so each line holds plain text.
-        Dim ca = Replace(Start, "<p>", "")
-        ca = Replace(ca, "</p>", "")
-        Return ca
+        Dim result = Replace(page, "<p>", "")
+        result = Replace(result, "</p>", "")
+        Return result
     End Function
 
 
