@@ -46,15 +46,7 @@ Public Class Model
     End Sub
 
     Function Get_File(ByVal url As String)
-        Dim page As String
-        Using Down As New System.Net.WebClient()
-            page = Down.DownloadString(New Uri(url))
-        End Using
-
-        ' Paragraph tags are stripped so each line holds plain text.
-        Dim result = Replace(page, "<p>", "")
-        result = Replace(result, "</p>", "")
-        Return result
+        Return Get_Internet_String(url)
     End Function
 
 
